@@ -93,4 +93,30 @@ Public Class JobTests
         Assert.Equal(chosen, folderField.Text)
     End Sub
 
+    ' Starts the program beside the Musepaxx stand-in, with rev as decoder and cp as encoder.
+    Private Shared Function StartTranscoding(ByVal folder As String) As Form
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Musepaxx.exe"), Path.Combine(folder, "Musepaxx.exe"))
+        Dim form As Form = Start(folder)
+        SetValues(form, "/usr/bin/rev", "", ".ape", "/usr/bin/cp", "/dev/stdin", ".mpc")
+        Return form
+    End Function
+
+    Private Shared Sub Transcode(ByVal form As Form)
+        form.Invoke(New Action(AddressOf CType(Field(form, "btnTrans"), Button).PerformClick))
+        Assert.Empty(CType(Field(form, "lbFiles"), ListBox).Items)
+        Assert.Equal(FormWindowState.Normal, form.WindowState)
+    End Sub
+
+    <Fact> Sub TranscodeRunsMusepaxxOnEachFileBesideIt()
+        Dim folder As String = NewFolder()
+        Dim form As Form = StartTranscoding(folder)
+        File.WriteAllText(Path.Combine(folder, "one.ape"), "abc" & vbLf)
+        File.WriteAllText(Path.Combine(folder, "two songs.ape"), "xyz" & vbLf)
+        Drop(form, Path.Combine(folder, "one.ape"), Path.Combine(folder, "two songs.ape"))
+        Transcode(form)
+        Assert.Equal("cba" & vbLf, File.ReadAllText(Path.Combine(folder, "one.mpc")))
+        Assert.Equal("zyx" & vbLf, File.ReadAllText(Path.Combine(folder, "two songs.mpc")))
+        Assert.Equal({"decoder_location = /usr/bin/rev", "decoder_settings = ", "decoder_extension = .ape", "encoder_location = /usr/bin/cp", "encoder_settings = /dev/stdin", "encoder_extension = .mpc"}, File.ReadAllLines(Path.Combine(folder, "Musepaxx.cfg")))
+    End Sub
+
 End Class
