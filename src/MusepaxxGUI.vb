@@ -67,18 +67,18 @@ Partial Public Class MusepaxxGUI
                     ' at a time.
                     Shell(txtMusepaxx.Text & " " & """" & lbFiles.Items(0) & """" & " " & """" & fstr.Substring(0, fstr.Length - 4) & txtEncExt.Text & """", AppWinStyle.NormalFocus, True)
                 Else
-                    ' Scan back from the fourth-to-last character to the last backslash. The path
+                    ' Scan back from the fourth-to-last character to the last separator. The path
                     ' must contain one there. For "C:\in\x.ape" this stops at c=6, keeping
                     ' "\x.ape".
                     Dim c As Integer = 3
                     Do
                         c = c + 1
-                        If fstr(fstr.Length - c) = "\" Then
+                        If fstr(fstr.Length - c) = Path.DirectorySeparatorChar Then
                             Exit Do
                         End If
                     Loop
-                    If fstr(fstr.Length - c) = "\" Then
-                        ' The file name keeps its leading backslash, so "D:\out" becomes
+                    If fstr(fstr.Length - c) = Path.DirectorySeparatorChar Then
+                        ' The file name keeps its leading separator, so "D:\out" becomes
                         ' "D:\out\x.ape".
                         fstr = txtDir.Text + fstr.Substring(fstr.Length - c)
                     End If

@@ -119,4 +119,17 @@ Public Class JobTests
         Assert.Equal({"decoder_location = /usr/bin/rev", "decoder_settings = ", "decoder_extension = .ape", "encoder_location = /usr/bin/cp", "encoder_settings = /dev/stdin", "encoder_extension = .mpc"}, File.ReadAllLines(Path.Combine(folder, "Musepaxx.cfg")))
     End Sub
 
+    <Fact> Sub TranscodeWritesIntoTheOutputFolder()
+        Dim folder As String = NewFolder()
+        Dim output As String = NewFolder()
+        Dim form As Form = StartTranscoding(folder)
+        File.WriteAllText(Path.Combine(folder, "one.ape"), "abc" & vbLf)
+        Answer(form, Sub() CType(Field(form, "chDir"), CheckBox).Checked = True, Nothing, "Cancel")
+        form.Invoke(New Action(Sub() Field(form, "txtDir").Text = output))
+        Drop(form, Path.Combine(folder, "one.ape"))
+        Transcode(form)
+        Assert.Equal("cba" & vbLf, File.ReadAllText(Path.Combine(output, "one.mpc")))
+        Assert.False(File.Exists(Path.Combine(folder, "one.mpc")))
+    End Sub
+
 End Class
