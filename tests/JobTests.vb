@@ -45,11 +45,12 @@ Public Class JobTests
         Dim form As Form = Start(folder)
         For Each name As String In {"Musepaxx", "Dec", "Enc"}
             Dim chosen As String = Path.Combine(folder, name & ".exe")
+            Dim pathField As Control = Field(form, If(name = "Musepaxx", "txtMusepaxx", "txt" & name & "Loc"))
             File.WriteAllText(chosen, "")
             Click(form, "btn" & name, chosen, "Open")
-            Assert.Equal(chosen, Field(form, If(name = "Musepaxx", "txtMusepaxx", "txt" & name & "Loc")).Text)
+            Assert.Equal(chosen, pathField.Text)
             Click(form, "btn" & name, Nothing, "Cancel")
-            Assert.Equal(chosen, Field(form, If(name = "Musepaxx", "txtMusepaxx", "txt" & name & "Loc")).Text)
+            Assert.Equal(chosen, pathField.Text)
         Next
     End Sub
 
