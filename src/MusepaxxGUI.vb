@@ -61,11 +61,11 @@ Partial Public Class MusepaxxGUI
             While lbFiles.Items.Count > 0
                 fstr = lbFiles.Items(0)
                 If chDir.Checked = False Then
-                    ' The last four characters are dropped and the encoder extension is appended
-                    ' as typed, so "song.ape" with ".mpc" gives "song.mpc". Both paths are quoted
+                    ' The decoder extension is dropped and the encoder extension is appended as
+                    ' typed, so "song.flac" with ".mp3" gives "song.mp3". Both paths are quoted
                     ' so spaces survive. Wait=True blocks until the tool exits, so files run one
                     ' at a time.
-                    Shell(txtMusepaxx.Text & " " & """" & lbFiles.Items(0) & """" & " " & """" & fstr.Substring(0, fstr.Length - 4) & txtEncExt.Text & """", AppWinStyle.NormalFocus, True)
+                    Shell(txtMusepaxx.Text & " " & """" & lbFiles.Items(0) & """" & " " & """" & fstr.Substring(0, fstr.Length - txtDecExt.Text.Length) & txtEncExt.Text & """", AppWinStyle.NormalFocus, True)
                 Else
                     ' Scan back from the fourth-to-last character to the last separator. The path
                     ' must contain one there. For "C:\in\x.ape" this stops at c=6, keeping
@@ -82,7 +82,7 @@ Partial Public Class MusepaxxGUI
                         ' "D:\out\x.ape".
                         fstr = txtDir.Text + fstr.Substring(fstr.Length - c)
                     End If
-                    Shell(txtMusepaxx.Text & " " & """" & lbFiles.Items(0) & """" & " " & """" & fstr.Substring(0, fstr.Length - 4) & txtEncExt.Text & """", AppWinStyle.NormalFocus, True)
+                    Shell(txtMusepaxx.Text & " " & """" & lbFiles.Items(0) & """" & " " & """" & fstr.Substring(0, fstr.Length - txtDecExt.Text.Length) & txtEncExt.Text & """", AppWinStyle.NormalFocus, True)
                 End If
                 lbFiles.Items.RemoveAt(0)
             End While

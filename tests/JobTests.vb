@@ -98,7 +98,7 @@ Public Class JobTests
     Private Shared Function StartTranscoding(ByVal folder As String) As Form
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Musepaxx.exe"), Path.Combine(folder, "Musepaxx.exe"))
         Dim form As Form = Start(folder)
-        SetValues(form, "/usr/bin/rev", "", ".ape", "/usr/bin/cp", "/dev/stdin", ".mpc")
+        SetValues(form, "/usr/bin/rev", "", ".flac", "/usr/bin/cp", "/dev/stdin", ".mpc")
         Return form
     End Function
 
@@ -111,23 +111,23 @@ Public Class JobTests
     <Fact> Sub TranscodeRunsMusepaxxOnEachFileBesideIt()
         Dim folder As String = NewFolder()
         Dim form As Form = StartTranscoding(folder)
-        File.WriteAllText(Path.Combine(folder, "one.ape"), "abc" & vbLf)
-        File.WriteAllText(Path.Combine(folder, "two songs.ape"), "xyz" & vbLf)
-        Drop(form, Path.Combine(folder, "one.ape"), Path.Combine(folder, "two songs.ape"))
+        File.WriteAllText(Path.Combine(folder, "one.flac"), "abc" & vbLf)
+        File.WriteAllText(Path.Combine(folder, "two songs.flac"), "xyz" & vbLf)
+        Drop(form, Path.Combine(folder, "one.flac"), Path.Combine(folder, "two songs.flac"))
         Transcode(form)
         Assert.Equal("cba" & vbLf, File.ReadAllText(Path.Combine(folder, "one.mpc")))
         Assert.Equal("zyx" & vbLf, File.ReadAllText(Path.Combine(folder, "two songs.mpc")))
-        Assert.Equal({"decoder_location = /usr/bin/rev", "decoder_settings = ", "decoder_extension = .ape", "encoder_location = /usr/bin/cp", "encoder_settings = /dev/stdin", "encoder_extension = .mpc"}, File.ReadAllLines(Path.Combine(folder, "Musepaxx.cfg")))
+        Assert.Equal({"decoder_location = /usr/bin/rev", "decoder_settings = ", "decoder_extension = .flac", "encoder_location = /usr/bin/cp", "encoder_settings = /dev/stdin", "encoder_extension = .mpc"}, File.ReadAllLines(Path.Combine(folder, "Musepaxx.cfg")))
     End Sub
 
     <Fact> Sub TranscodeWritesIntoTheOutputFolder()
         Dim folder As String = NewFolder()
         Dim output As String = NewFolder()
         Dim form As Form = StartTranscoding(folder)
-        File.WriteAllText(Path.Combine(folder, "one.ape"), "abc" & vbLf)
+        File.WriteAllText(Path.Combine(folder, "one.flac"), "abc" & vbLf)
         Answer(form, Sub() CType(Field(form, "chDir"), CheckBox).Checked = True, Nothing, "Cancel")
         form.Invoke(New Action(Sub() Field(form, "txtDir").Text = output))
-        Drop(form, Path.Combine(folder, "one.ape"))
+        Drop(form, Path.Combine(folder, "one.flac"))
         Transcode(form)
         Assert.Equal("cba" & vbLf, File.ReadAllText(Path.Combine(output, "one.mpc")))
         Assert.False(File.Exists(Path.Combine(folder, "one.mpc")))
