@@ -134,23 +134,23 @@ Partial Public Class MusepaxxGUI
             While Not EOF(fnum)
                 fstr = LineInput(fnum)
                 ' Each line must follow the "key = value" layout written by Save settings. The
-                ' value starts at the key length plus three: 16+3=19, or 17+3=20 for the extension
-                ' keys.
-                If fstr(0) = "d" Then
-                    If fstr.Substring(0, 16) = "decoder_location" Then
-                        txtDecLoc.Text = fstr.Substring(19)
-                    ElseIf fstr.Substring(0, 16) = "decoder_settings" Then
-                        txtDecSet.Text = fstr.Substring(19)
-                    ElseIf fstr.Substring(0, 17) = "decoder_extension" Then
-                        txtDecExt.Text = fstr.Substring(20)
+                ' value follows the key and " = ": from the 20th character on, or from the 21st for
+                ' the extension keys.
+                If fstr.StartsWith("d") Then
+                    If fstr.StartsWith("decoder_location") Then
+                        txtDecLoc.Text = Mid(fstr, 20)
+                    ElseIf fstr.StartsWith("decoder_settings") Then
+                        txtDecSet.Text = Mid(fstr, 20)
+                    ElseIf fstr.StartsWith("decoder_extension") Then
+                        txtDecExt.Text = Mid(fstr, 21)
                     End If
-                ElseIf fstr(0) = "e" Then
-                    If fstr.Substring(0, 16) = "encoder_location" Then
-                        txtEncLoc.Text = fstr.Substring(19)
-                    ElseIf fstr.Substring(0, 16) = "encoder_settings" Then
-                        txtEncSet.Text = fstr.Substring(19)
-                    ElseIf fstr.Substring(0, 17) = "encoder_extension" Then
-                        txtEncExt.Text = fstr.Substring(20)
+                ElseIf fstr.StartsWith("e") Then
+                    If fstr.StartsWith("encoder_location") Then
+                        txtEncLoc.Text = Mid(fstr, 20)
+                    ElseIf fstr.StartsWith("encoder_settings") Then
+                        txtEncSet.Text = Mid(fstr, 20)
+                    ElseIf fstr.StartsWith("encoder_extension") Then
+                        txtEncExt.Text = Mid(fstr, 21)
                     End If
                 End If
             End While
@@ -191,21 +191,21 @@ Partial Public Class MusepaxxGUI
                 fstr = LineInput(fnum)
                 ' This uses the same layout as Load settings, so both parsers must change together
                 ' with the writers.
-                If fstr(0) = "d" Then
-                    If fstr.Substring(0, 16) = "decoder_location" Then
-                        txtDecLoc.Text = fstr.Substring(19)
-                    ElseIf fstr.Substring(0, 16) = "decoder_settings" Then
-                        txtDecSet.Text = fstr.Substring(19)
-                    ElseIf fstr.Substring(0, 17) = "decoder_extension" Then
-                        txtDecExt.Text = fstr.Substring(20)
+                If fstr.StartsWith("d") Then
+                    If fstr.StartsWith("decoder_location") Then
+                        txtDecLoc.Text = Mid(fstr, 20)
+                    ElseIf fstr.StartsWith("decoder_settings") Then
+                        txtDecSet.Text = Mid(fstr, 20)
+                    ElseIf fstr.StartsWith("decoder_extension") Then
+                        txtDecExt.Text = Mid(fstr, 21)
                     End If
-                ElseIf fstr(0) = "e" Then
-                    If fstr.Substring(0, 16) = "encoder_location" Then
-                        txtEncLoc.Text = fstr.Substring(19)
-                    ElseIf fstr.Substring(0, 16) = "encoder_settings" Then
-                        txtEncSet.Text = fstr.Substring(19)
-                    ElseIf fstr.Substring(0, 17) = "encoder_extension" Then
-                        txtEncExt.Text = fstr.Substring(20)
+                ElseIf fstr.StartsWith("e") Then
+                    If fstr.StartsWith("encoder_location") Then
+                        txtEncLoc.Text = Mid(fstr, 20)
+                    ElseIf fstr.StartsWith("encoder_settings") Then
+                        txtEncSet.Text = Mid(fstr, 20)
+                    ElseIf fstr.StartsWith("encoder_extension") Then
+                        txtEncExt.Text = Mid(fstr, 21)
                     End If
                 End If
             End While
