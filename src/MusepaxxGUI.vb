@@ -1,4 +1,3 @@
-Imports System.Data
 Imports System.IO
 
 Partial Public Class MusepaxxGUI
