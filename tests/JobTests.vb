@@ -1,4 +1,4 @@
-' One test a job of JOBS.md, through the form that Sub Main opens.
+' Tests of what the program does for its user, each through the form that Sub Main opens.
 Public Class JobTests
     Implements IDisposable
 
